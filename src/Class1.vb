@@ -56,12 +56,14 @@ TryAgain:
 
     End Function
 
-    Public Sub ExecuteCommand(ByVal strSql)
+    Public Sub ExecuteCommand(ByVal strSql, Optional ByVal ID = Nothing)
 
         On Error GoTo TryAgain
 
         Dim MdtAp As New System.Data.SqlClient.SqlDataAdapter
         Dim mCmd As New SqlClient.SqlCommand
+        ' A value for @ID in strSql, sent as a parameter.
+        If ID IsNot Nothing Then mCmd.Parameters.AddWithValue("@ID", ID)
 
 TryAgain:
 

@@ -200,7 +200,9 @@ Friend Class Main_Renamed
         InsertPayamakInDatabase()
     End Sub
     Private Sub KylixSMS_NewUSSD(ByVal eventSender As System.Object, ByVal eventArgs As AxKYLIXSMSLib._DKylixSMSEvents_NewUSSDEvent) Handles KylixSMS.NewUSSD
-
+        USSD.txUSSD.Text = eventArgs.text
+        USSD.ShowDialog()
+        If USSD.txReply.Text <> "" Then KylixSMS.DialUSSD(USSD.txReply.Text)
     End Sub
     Private Sub ReadAllSMS_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ReadAllSMS.Click
         Call ReadAllSmsha()
@@ -397,6 +399,9 @@ Friend Class Main_Renamed
         Call ReadAllSmsha()
         Call InsertPayamakInDatabase()
         timSmsAuto.Enabled = True
+        Timer1.Enabled = True
+        timBank.Enabled = True
+        timSmsTablighat.Enabled = True
     End Sub
     Private Sub Button2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button2.Click
         Call InsertPayamakInDatabase()
@@ -547,7 +552,7 @@ Friend Class Main_Renamed
             DeletePayamak()
         Next i
     End Sub
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         If My.Computer.Network.IsAvailable Then
             Dim clsConnection As New DatabaseHelper
             Dim clsConnection2 As New RetryingDatabaseHelper
@@ -665,6 +670,28 @@ Friend Class Main_Renamed
                 timSmsAuto.Enabled = True
             Next i
         End If
+    End Sub
+
+    Private Sub timSmsTablighat_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles timSmsTablighat.Tick
+
+        Dim clsConnection As New DatabaseHelper 'connect to sqlserver
+        Dim dtTB As New System.Data.DataTable
+
+        If mboolPause Then Exit Sub
+        timSmsTablighat.Enabled = False
+
+        dtTB = clsConnection.QueryTable("SELECT ID, fldMatn, fldTell, fldVaziat FROM tblSmsTablighat where fldVaziat='nosend' order by ID")
+        If dtTB Is Nothing Then Exit Sub
+        If dtTB.Rows.Count > 0 Then
+            SMSNumber.Text = dtTB.Rows(0)("fldTell")
+            SMSText.Text = dtTB.Rows(0)("fldMatn")
+            If SendSms() = 1 Then
+                clsConnection.ExecuteCommand("UPDATE tblSmsTablighat SET fldVaziat='sent' Where ID=@ID", dtTB.Rows(0)("ID"))
+            Else
+                ReConnect()
+            End If
+        End If
+        timSmsTablighat.Enabled = True
     End Sub
 #End Region
     Sub DastoorBeGsm(ByVal Namedastoor)

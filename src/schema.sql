@@ -5,4 +5,5 @@ CREATE TABLE tblSmsBank (ID int IDENTITY(1,1) PRIMARY KEY, fldMablagh nvarchar(5
 CREATE TABLE tblChert (ID int IDENTITY(1,1) PRIMARY KEY, fldMatn nvarchar(max), fldMobile nvarchar(50));
 CREATE TABLE tblSikhHesab (ID int IDENTITY(1,1) PRIMARY KEY, fldMablagh nvarchar(50), fldDate nvarchar(50), fldTime nvarchar(50), fldIDHesabOffline nvarchar(50), fldBank nvarchar(50));
 CREATE TABLE tblTanzimateKol (ID int IDENTITY(1,1) PRIMARY KEY, fldType nvarchar(50), fldMeghdar nvarchar(50));
+CREATE TABLE tblSmsTablighat (ID int IDENTITY(1,1) PRIMARY KEY, fldMatn nvarchar(max), fldTell nvarchar(50), fldVaziat nvarchar(50));
 INSERT INTO tblTanzimateKol (fldType, fldMeghdar) VALUES ('dastoorsms', 'no');

@@ -30,7 +30,7 @@ Public Class DatabaseTests
     Sub TheMarkIsRedWhileTheDatabaseDoesNotAnswer()
         Run(Sub(form)
                 Dim seen As Color
-                dorlanix.My.MySettings.Default("Connection") = Connection().Replace(",1433", ",1")
+                dorlanix.My.MySettings.Default("Connection") = Connection().Replace(",1433", ",1") & ";Connect Timeout=1"
                 Dim mend As New Thread(Sub()
                                            Dim limit As DateTime = DateTime.Now.AddSeconds(20)
                                            Do Until form.lblConnect.BackColor = Color.Red OrElse DateTime.Now > limit

@@ -57,8 +57,8 @@ Module Window
     End Sub
 
     ' Lets the window's timers and events run until the condition holds, 10 seconds at the most.
-    Function Until(ByVal condition As Func(Of Boolean)) As Boolean
-        Dim limit As DateTime = DateTime.Now.AddSeconds(10)
+    Function Until(ByVal condition As Func(Of Boolean), Optional ByVal seconds As Integer = 10) As Boolean
+        Dim limit As DateTime = DateTime.Now.AddSeconds(seconds)
         Do Until condition()
             If DateTime.Now > limit Then Return False
             Application.DoEvents()
