@@ -21,12 +21,12 @@ Friend Class Main_Renamed
     End Function
     Function ConvertDate(ByVal dtDate)
         Dim PosDoteh, PosSlash1, strAddZero, tempDate As String
-        dtDate = "96/11/22"
         tempDate = Mid(dtDate, 1, 2)
-        PosSlash1 = InStr(Mid(dtDate, 3), "/")
-        tempDate = tempDate + AddZero(Mid(dtDate, 4, PosSlash1))
+        PosSlash1 = InStr(Mid(dtDate, 4), "/")
+        tempDate = tempDate + AddZero(Mid(dtDate, 4, PosSlash1 - 1))
         PosDoteh = InStrRev(dtDate, "/")
         tempDate = tempDate + AddZero(Mid(dtDate, PosDoteh + 1))
+        Return tempDate
     End Function
     Private Sub GetSMSFolders()
         SMSFolders.Items.Clear()
@@ -414,6 +414,7 @@ Friend Class Main_Renamed
         Dim itemcount As Integer = SMSList.Items.Count
         Dim ID As Integer
         Dim strLocation As String
+        Dim strNumber As String
         Dim Bank As String
         Dim PosKalameMoavagh As Integer
         Dim PosRial As Integer
@@ -425,14 +426,15 @@ Friend Class Main_Renamed
 
             Matn = SMSList.Items(i).SubItems(7).Text.Replace("'", "")
             strLocation = SMSList.Items(i).SubItems(3).Text
+            strNumber = SMSList.Items(i).SubItems(5).Text
 
-            If Len(KylixSMS.LastReadSMSNumber) > 6 Then
-                If Mid(KylixSMS.LastReadSMSNumber, Len(KylixSMS.LastReadSMSNumber) - 7, 8) = "06423923" Then
+            If Len(strNumber) > 6 Then
+                If Mid(strNumber, Len(strNumber) - 7, 8) = "06423923" Then
                     If Matn.Length < 10 Then
                         PosManabe = PosManabe + Matn
                         mStrShomareHesabAnsar = PosManabe
                         Dim clsConnection1 As New RetryingDatabaseHelper 'connect to sqlserver
-                        clsConnection1.ExecuteCommand("INSERT INTO tblSmsBank (fldMablagh, fldDate, fldTime,fldBank,fldShomareHesab) VALUES('" & mStrMablaghAnsar & "','" & "96" & ConvertDate(mStrDateAnsar) & "','" & mstrTimeAnsar & "','" & "ansar" & "','" & mStrShomareHesabAnsar & "') ")
+                        clsConnection1.ExecuteCommand("INSERT INTO tblSmsBank (fldMablagh, fldDate, fldTime,fldBank,fldShomareHesab) VALUES('" & mStrMablaghAnsar & "','" & mStrDateAnsar & "','" & mstrTimeAnsar & "','" & "ansar" & "','" & mStrShomareHesabAnsar & "') ")
                         Label25.Text = ""
                         mStrDateAnsar = ""
                         mStrMablaghAnsar = ""
@@ -442,15 +444,15 @@ Friend Class Main_Renamed
                 End If
             End If
 
-            If Len(Matn) > 20 And Len(KylixSMS.LastReadSMSNumber) > 6 Then
+            If Len(Matn) > 20 And Len(strNumber) > 6 Then
 
-                If Mid(KylixSMS.LastReadSMSNumber, Len(KylixSMS.LastReadSMSNumber) - 7, 8) = "20004000" Then
+                If Mid(strNumber, Len(strNumber) - 7, 8) = "20004000" Then
                     Bank = "meli"
                 End If
-                If Mid(KylixSMS.LastReadSMSNumber, Len(KylixSMS.LastReadSMSNumber) - 7, 8) = "20004008" Then
+                If Mid(strNumber, Len(strNumber) - 7, 8) = "20004008" Then
                     Bank = "saderat"
                 End If
-                If Mid(KylixSMS.LastReadSMSNumber, Len(KylixSMS.LastReadSMSNumber) - 7, 8) = "06423923" Then
+                If Mid(strNumber, Len(strNumber) - 7, 8) = "06423923" Then
                     Bank = "ansar"
                 End If
                 If Bank = "meli" Or Bank = "saderat" Or Bank = "ansar" Then
@@ -503,7 +505,7 @@ Friend Class Main_Renamed
                         'ansar end
 
                         Dim MatnAgha As New RetryingDatabaseHelper 'connect to sqlserver
-                        MatnAgha.ExecuteCommand("INSERT INTO tblChert (fldMatn,fldMobile) VALUES(N'" & Matn & "','" & SqlText(KylixSMS.LastReadSMSNumber) & "') ")
+                        MatnAgha.ExecuteCommand("INSERT INTO tblChert (fldMatn,fldMobile) VALUES(N'" & Matn & "','" & SqlText(strNumber) & "') ")
 
 
                     End If
@@ -518,7 +520,7 @@ Friend Class Main_Renamed
                         Dim clsConnection2 As New RetryingDatabaseHelper 'connect to sqlserver
 
                         clsConnection2.ExecuteCommand("INSERT INTO tblSmsBank (fldMablagh, fldDate, fldTime,fldBank) VALUES('" & mablagh & "','" & "96" & Tarikh & "','" & mablaPayam & "','" & Bank & "') ")
-                        clsConnection2.ExecuteCommand("INSERT INTO tblChert (fldMatn,fldMobile) VALUES(N'" & Matn & "','" & SqlText(KylixSMS.LastReadSMSNumber) & "') ")
+                        clsConnection2.ExecuteCommand("INSERT INTO tblChert (fldMatn,fldMobile) VALUES(N'" & Matn & "','" & SqlText(strNumber) & "') ")
 
                     ElseIf ID < 0 Then
                         ID2 = InStr(Matn, ":") + 1
@@ -530,22 +532,22 @@ Friend Class Main_Renamed
 
                             clsConnection3.ExecuteCommand("INSERT INTO tblSmsBank (fldMablagh, fldDate, fldTime) VALUES('" & mablagh & "','" & "96" & Tarikh & "','" & mablaPayam & "' ) ")
 
-                            clsConnection3.ExecuteCommand("INSERT INTO tblChert (fldMatn,fldMobile) VALUES(N'" & Matn & "','" & SqlText(KylixSMS.LastReadSMSNumber) & "') ")
+                            clsConnection3.ExecuteCommand("INSERT INTO tblChert (fldMatn,fldMobile) VALUES(N'" & Matn & "','" & SqlText(strNumber) & "') ")
                         Else
                             Dim MatnAgha5 As New RetryingDatabaseHelper 'connect to sqlserver
-                            MatnAgha5.ExecuteCommand("INSERT INTO tblChert (fldMatn,fldMobile) VALUES(N'" & Matn & "','" & SqlText(KylixSMS.LastReadSMSNumber) & "') ")
+                            MatnAgha5.ExecuteCommand("INSERT INTO tblChert (fldMatn,fldMobile) VALUES(N'" & Matn & "','" & SqlText(strNumber) & "') ")
                         End If
                     End If
 
                 Else
                     Dim MatnAga As New RetryingDatabaseHelper 'connect to sqlserver
-                    MatnAga.ExecuteCommand("INSERT INTO tblChert (fldMatn,fldMobile) VALUES(N'" & Matn & "','" & SqlText(KylixSMS.LastReadSMSNumber) & "') ")
+                    MatnAga.ExecuteCommand("INSERT INTO tblChert (fldMatn,fldMobile) VALUES(N'" & Matn & "','" & SqlText(strNumber) & "') ")
                 End If
 
 
             Else
                 Dim MatnAga As New RetryingDatabaseHelper 'connect to sqlserver
-                MatnAga.ExecuteCommand("INSERT INTO tblChert (fldMatn,fldMobile) VALUES(N'" & Matn & "','" & SqlText(KylixSMS.LastReadSMSNumber) & "') ")
+                MatnAga.ExecuteCommand("INSERT INTO tblChert (fldMatn,fldMobile) VALUES(N'" & Matn & "','" & SqlText(strNumber) & "') ")
             End If
 
             SMSLocation.Text = strLocation
