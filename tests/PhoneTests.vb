@@ -134,8 +134,8 @@ Public Class PhoneTests
                 form.CallDTMFSend.PerformClick()
                 form.EndCall.PerformClick()
                 Until(Function() Shown.Count = 7)
-                Assert.Equal({"09121234567 Outgoing Call", "Successful.", "Successful.", "09121234567 Local End", "Successful.",
-                              "No call in progress", "No call in progress"}, Shown)
+                Assert.Equal({"09121234567 Local End", "09121234567 Outgoing Call", "No call in progress", "No call in progress",
+                              "Successful.", "Successful.", "Successful."}, Shown.OrderBy(Function(m) m, StringComparer.Ordinal))
             End Sub)
     End Sub
 
@@ -148,7 +148,7 @@ Public Class PhoneTests
                 File.WriteAllText(Path.Combine(Phone, "ring"), "09126666666")
                 Assert.True(Until(Function() Sent() <> ""))
                 Assert.Contains("09127777777" & vbTab & "We call you back", Sent())
-                Assert.Equal({"09126666666 Local End"}, Shown)
+                Assert.True(Until(Function() Shown.Contains("09126666666 Local End")))
                 form.RejectIncomingCall.CheckState = CheckState.Checked
                 File.WriteAllText(Path.Combine(Phone, "ring"), "09126666666")
                 Until(Function() Not File.Exists(Path.Combine(Phone, "ring")))

@@ -84,6 +84,7 @@ Namespace AxKYLIXSMSLib
         Private mCall As String
         Private mRinging As String
         Private mUSSD As String
+        Private mCallEvents As New Queue(Of _DKylixSMSEvents_NewCallEvent)
         Private mToRead As New List(Of String)
         Private mRead As New HashSet(Of String)
         Private mKnown As New HashSet(Of String)
@@ -130,6 +131,7 @@ Namespace AxKYLIXSMSLib
             mCall = Nothing
             mRinging = Nothing
             mUSSD = Nothing
+            mCallEvents.Clear()
             Return 1
         End Function
 
@@ -305,7 +307,7 @@ Namespace AxKYLIXSMSLib
             Dim line As String = String.Join(vbTab, DateTime.Now.ToString("yyyy/MM/dd HH:mm:ss"), number,
                 text.Replace(vbCrLf, "\n").Replace(vbLf, "\n"), url,
                 "flash=" & IsFlashSMS & " validity=" & SMSValidity & " report=" & RequestDeliveryReport)
-            File.AppendAllText(Path.Combine(mPhone, "sent"), line & vbLf, Encoding.UTF8)
+            File.AppendAllText(Path.Combine(mPhone, "sent"), line & vbLf)
             If RequestDeliveryReport = 1 Then RaiseEvent NewDeliveryReport(Me, New _DKylixSMSEvents_NewDeliveryReportEvent(1))
             Return 1
         End Function
@@ -314,7 +316,7 @@ Namespace AxKYLIXSMSLib
             If NotConnected() Then Return -1
             If Not Regex.IsMatch(number & "", "^\+?[0-9]+$") Then Return Fail("Invalid number")
             mCall = number
-            RaiseEvent NewCall(Me, New _DKylixSMSEvents_NewCallEvent(2, number))
+            mCallEvents.Enqueue(New _DKylixSMSEvents_NewCallEvent(2, number))
             Return 1
         End Function
 
@@ -332,7 +334,7 @@ Namespace AxKYLIXSMSLib
             If number Is Nothing Then Return Fail("No call in progress")
             mCall = Nothing
             mRinging = Nothing
-            RaiseEvent NewCall(Me, New _DKylixSMSEvents_NewCallEvent(6, number))
+            mCallEvents.Enqueue(New _DKylixSMSEvents_NewCallEvent(6, number))
             Return 1
         End Function
 
@@ -350,8 +352,12 @@ Namespace AxKYLIXSMSLib
             Return 1
         End Function
 
-        ' While connected, looks into the phone once a second: new SMS, a ringing call, a USSD answer.
+        ' While connected, looks into the phone once a second: the events of calls made or ended, new SMS, a
+        ' ringing call, a USSD answer.
         Private Sub mPoll_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles mPoll.Tick
+            Do While mPhone IsNot Nothing AndAlso mCallEvents.Count > 0
+                RaiseEvent NewCall(Me, mCallEvents.Dequeue())
+            Loop
             If mPhone Is Nothing Then Exit Sub
             For Each smsFile As String In NewMessageFiles()
                 If Not mKnown.Contains(smsFile) Then
