@@ -69,8 +69,10 @@ Public Class DatabaseTests
             End Sub)
     End Sub
 
+    ' The program runs in a process of its own here, since restart and end stop the process they run in.
     <Fact>
     Sub RemoteRestartAndEndStartTheProgramAnewAndStopIt()
+        dorlanix.My.MySettings.Default("Connection") = Connection()
         Dim program As Process = Process.Start(New ProcessStartInfo("mono", Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "dorlanix.exe")) With {.UseShellExecute = False, .WorkingDirectory = Path.GetTempPath()})
         Try
             Thread.Sleep(3000)
@@ -78,10 +80,17 @@ Public Class DatabaseTests
             Assert.True(program.WaitForExit(10000))
             Assert.Equal("no", Command())
             Execute("UPDATE tblTanzimateKol SET fldMeghdar='end' WHERE fldType='dastoorsms'")
-            Thread.Sleep(3000)
+            Dim limit As DateTime = DateTime.Now.AddSeconds(15)
+            Do Until Command() = "no" OrElse DateTime.Now > limit
+                Thread.Sleep(200)
+            Loop
             Assert.Equal("no", Command())
+            Thread.Sleep(1000)
+            Dim running As Process = Process.Start("pkill", "-0 -f dorlanix.exe")
+            running.WaitForExit()
+            Assert.Equal(1, running.ExitCode)
         Finally
-            If Not program.HasExited Then program.Kill()
+            Process.Start("pkill", "-f dorlanix.exe").WaitForExit()
             dorlanix.My.MyProject.Forms.Main_Renamed = Nothing
         End Try
     End Sub
