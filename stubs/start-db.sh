@@ -9,7 +9,12 @@ field() { echo "$connection" | tr ';' '\n' | sed -n "s/^$1=//p"; }
 port=$(field "Data Source" | sed -n 's/.*,//p'); port=${port:-1433}
 user=$(field "User ID"); password=$(field "Password"); database=$(field "Initial Catalog")
 
-pg_ctlcluster 15 main start 2>/dev/null || pg_ctlcluster 15 main status >/dev/null
+if ! pg_ctlcluster 15 main status >/dev/null 2>&1; then
+  # A socket lock left by a server that no longer runs stops the start when its PID now belongs to another process.
+  rm -f /var/run/postgresql/.s.PGSQL.*
+  install -d -o postgres -g postgres -m 2775 /var/run/postgresql
+  pg_ctlcluster 15 main start
+fi
 psql_admin() { su postgres -c "psql -v ON_ERROR_STOP=1 -qtA $*"; }
 [ -n "$(psql_admin "-c \"SELECT 1 FROM pg_roles WHERE rolname='$user'\"")" ] ||
   psql_admin "-c \"CREATE ROLE $user LOGIN PASSWORD '$password'\""
