@@ -446,6 +446,7 @@ Friend Class Main_Renamed
 
             If Len(Matn) > 20 And Len(strNumber) > 6 Then
 
+                Bank = ""
                 If Mid(strNumber, Len(strNumber) - 7, 8) = "20004000" Then
                     Bank = "meli"
                 End If
@@ -503,10 +504,6 @@ Friend Class Main_Renamed
                             mStrMablaghAnsar = mablagh
                         End If
                         'ansar end
-
-                        Dim MatnAgha As New RetryingDatabaseHelper 'connect to sqlserver
-                        MatnAgha.ExecuteCommand("INSERT INTO tblChert (fldMatn,fldMobile) VALUES(N'" & Matn & "','" & SqlText(strNumber) & "') ")
-
 
                     End If
                     If ID > 0 Then

@@ -1,10 +1,11 @@
 #!/usr/bin/env bash
-# Starts the database that the program's setting Connection (src/app.config) names: PostgreSQL 15, a role and
-# database of that login, and the SQL Server stand-in (stubs/SqlServer) on 127.0.0.1 in front of it; on a new
-# database, loads src/schema.sql through the stand-in. The stand-in keeps running; its log is in $TMPDIR.
+# Starts the database that the program's setting Connection (src/app.config, or the config file given) names:
+# PostgreSQL 15, a role and database of that login, and the SQL Server stand-in (stubs/SqlServer) on 127.0.0.1 in
+# front of it; on a new database, loads src/schema.sql through the stand-in. The stand-in keeps running; its log is
+# in $TMPDIR.
 set -eu
 root=$(cd "$(dirname "$0")/.." && pwd)
-connection=$(grep -o 'Data Source=[^<]*' "$root/src/app.config")
+connection=$(grep -o 'Data Source=[^<]*' "${1:-$root/src/app.config}")
 field() { echo "$connection" | tr ';' '\n' | sed -n "s/^$1=//p"; }
 port=$(field "Data Source" | sed -n 's/.*,//p'); port=${port:-1433}
 user=$(field "User ID"); password=$(field "Password"); database=$(field "Initial Catalog")

@@ -12,15 +12,17 @@ Public Class BankSmsTests
                 File.Delete(Path.Combine(Phone, "Inbox", "1"))
                 Waiting(1, "+989121234567", "Salam")
                 Waiting(2, "+9820004000", "Variz be 12345671,500,000+ Mande 1122-10:30")
-                Waiting(3, "+9820004008", "Saderat 1234567890 2,000,000+ Mande 1123-11:45")
-                Waiting(4, "+9820004000", "Bardasht:250,000- Mande 1124-09:15")
-                Waiting(5, "+982106423923", "واریز به حساب 1234567890" & "3,000,000ريال 96/1/15 10:20 از0101")
-                Waiting(6, "+982106423923", "5678")
+                Waiting(3, "+989121234567", "Meeting moved: 10-11 tomorrow, bring the papers")
+                Waiting(4, "+9820004008", "Saderat 1234567890 2,000,000+ Mande 1123-11:45")
+                Waiting(5, "+9820004000", "Bardasht:250,000- Mande 1124-09:15")
+                Waiting(6, "+982106423923", "واریز به حساب 1234567890" & "3,000,000ريال 96/1/15 10:20 از0101")
+                Waiting(7, "+982106423923", "5678")
                 Connect(form)
                 Assert.Equal({"+989121234567:Salam", "+9820004000:Variz be 12345671,500,000+ Mande 1122-10:30",
+                              "+989121234567:Meeting moved: 10-11 tomorrow, bring the papers",
                               "+9820004008:Saderat 1234567890 2,000,000+ Mande 1123-11:45", "+9820004000:Bardasht:250,000- Mande 1124-09:15",
                               "+982106423923:واریز به حساب 12345678903,000,000ريال 96/1/15 10:20 از0101", "+982106423923:5678"},
-                             Db("SELECT DISTINCT ON (fldMatn) fldMobile, fldMatn, ID FROM tblChert ORDER BY fldMatn, ID").Rows.Cast(Of DataRow).OrderBy(Function(r) r("ID")).Select(Function(r) r("fldMobile") & ":" & r("fldMatn")))
+                             Db("SELECT fldMobile, fldMatn FROM tblChert ORDER BY ID").Rows.Cast(Of DataRow).Select(Function(r) r("fldMobile") & ":" & r("fldMatn")))
                 Assert.Equal({"1500000 961122 10:30 meli ", "2000000 961123 11:45 saderat ", "-250000 961124 09:15  ", "3000000 960115 10:20 ansar 01015678"},
                              Db("SELECT fldMablagh, fldDate, fldTime, fldBank, fldShomareHesab FROM tblSmsBank ORDER BY ID").Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", r.ItemArray)))
                 Assert.Empty(Directory.GetFiles(Path.Combine(Phone, "Inbox")))

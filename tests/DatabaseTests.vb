@@ -69,11 +69,13 @@ Public Class DatabaseTests
             End Sub)
     End Sub
 
-    ' The program runs in a process of its own here, since restart and end stop the process they run in.
+    ' The program runs in a process of its own here, since restart and end stop the process they run in. It carries
+    ' an argument of the test's own, which a restart passes on, so that only the processes the test started are ended.
     <Fact>
     Sub RemoteRestartAndEndStartTheProgramAnewAndStopIt()
         dorlanix.My.MySettings.Default("Connection") = Connection()
-        Dim program As Process = Process.Start(New ProcessStartInfo("mono", Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "dorlanix.exe")) With {.UseShellExecute = False, .WorkingDirectory = Path.GetTempPath()})
+        Dim mark As String = "test-" & Guid.NewGuid().ToString("N")
+        Dim program As Process = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "dorlanix.exe") & """ " & mark) With {.UseShellExecute = False, .WorkingDirectory = Path.GetTempPath()})
         Try
             Thread.Sleep(3000)
             Execute("UPDATE tblTanzimateKol SET fldMeghdar='restart' WHERE fldType='dastoorsms'")
@@ -86,11 +88,11 @@ Public Class DatabaseTests
             Loop
             Assert.Equal("no", Command())
             Thread.Sleep(1000)
-            Dim running As Process = Process.Start("pkill", "-0 -f dorlanix.exe")
+            Dim running As Process = Process.Start("pkill", "-0 -f " & mark)
             running.WaitForExit()
             Assert.Equal(1, running.ExitCode)
         Finally
-            Process.Start("pkill", "-f dorlanix.exe").WaitForExit()
+            Process.Start("pkill", "-f " & mark).WaitForExit()
             dorlanix.My.MyProject.Forms.Main_Renamed = Nothing
         End Try
     End Sub

@@ -27,7 +27,7 @@ Module Window
 
     Private Sub RunHere(ByVal body As Action(Of Main_Renamed))
         Shown.Clear()
-        ' Mono's settings provider reads the runner's config, not this assembly's: the setting is taken from app.config.
+        ' Mono's settings provider reads the runner's config, not this assembly's: the setting is taken from the program's.
         dorlanix.My.MySettings.Default("Connection") = Connection()
         Phone = Path.Combine(Path.GetTempPath(), "phone-" & Guid.NewGuid().ToString("N"))
         My.Computer.FileSystem.CopyDirectory(Path.Combine(Root, "stubs", "phone"), Phone)
@@ -67,8 +67,9 @@ Module Window
         Return True
     End Function
 
+    ' The setting of the built program beside the tests, whose database tests/run makes the tests' own.
     Function Connection() As String
-        Return XDocument.Load(Path.Combine(Root, "src", "app.config")).Descendants("value").First().Value
+        Return XDocument.Load(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "dorlanix.exe.config")).Descendants("value").First().Value
     End Function
 
     Function Db(ByVal sql As String) As DataTable
