@@ -16,6 +16,7 @@ Public Class DatabaseHelper
         Dim mCmd As New SqlClient.SqlCommand
 
         Dim mDa As New System.Data.SqlClient.SqlDataAdapter
+        Dim intTry As Integer
 TryAgain:
 10:     Try
             ' ConnectionString cannot be changed while the connection is open, so an open
@@ -30,9 +31,13 @@ TryAgain:
         Catch ex As Exception
             Main_Renamed.lblConnect.BackColor = Color.Red
 
-            ' Loops until Open succeeds, so Connect only returns with an open connection and a
-            ' green mark.
-            GoTo TryAgain
+            ' Tries three times, half a second apart; then returns with the connection closed and
+            ' a red mark.
+            intTry = intTry + 1
+            If intTry < 3 Then
+                System.Threading.Thread.Sleep(500)
+                GoTo TryAgain
+            End If
         End Try
 
     End Sub
@@ -97,6 +102,7 @@ Public Class RetryingDatabaseHelper
         Dim mCmd As New SqlClient.SqlCommand
 
         Dim mDa As New System.Data.SqlClient.SqlDataAdapter
+        Dim intTry As Integer
 TryAgain:
 10:     Try
             If mCon.State = ConnectionState.Open Then mCon.Close()
@@ -112,7 +118,11 @@ TryAgain:
         Catch ex As Exception
             Main_Renamed.lblConnect.BackColor = Color.Red
 
-            GoTo TryAgain
+            intTry = intTry + 1
+            If intTry < 3 Then
+                System.Threading.Thread.Sleep(500)
+                GoTo TryAgain
+            End If
         End Try
 
     End Sub
@@ -123,6 +133,8 @@ TryAgain:
         Dim DTTemp As New DataTable
 TryAgain:
 10:     Connect()
+        ' While the database does not answer, the table comes back empty.
+        If mCon.State = ConnectionState.Closed Then Return DTTemp
 
         MdtAp.SelectCommand.CommandText = strSql
         MdtAp.SelectCommand.ExecuteNonQuery()
@@ -137,10 +149,7 @@ TryAgain:
     End Function
 
     Public Sub ExecuteCommand(ByVal strSql)
-        ' Errors are skipped statement by statement, so Close still runs and nothing reaches the
-        ' caller.
-        On Error Resume Next
-
+        ' An error of the command reaches the caller once the connection is closed.
         Dim MdtAp As New System.Data.SqlClient.SqlDataAdapter
         Dim mCmd As New SqlClient.SqlCommand
 
@@ -148,8 +157,11 @@ TryAgain:
         mCmd.Connection = mCon
         MdtAp.SelectCommand = mCmd
         MdtAp.SelectCommand.CommandText = strSql
-        MdtAp.SelectCommand.ExecuteNonQuery()
-        mCon.Close()
+        Try
+            MdtAp.SelectCommand.ExecuteNonQuery()
+        Finally
+            mCon.Close()
+        End Try
 
     End Sub
 

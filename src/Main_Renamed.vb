@@ -335,7 +335,7 @@ Friend Class Main_Renamed
 
         dtTB = clsConnection.QueryTable("Select * from tblSikhTarakonesh Where (fldPeigiri IS NOT NULL) AND (fldSms IS NULL) Order by ID")
         Dim rowindex As Long = 0
-        If dtTB Is Nothing Then Exit Sub
+        If dtTB Is Nothing Then Timer1.Enabled = True : Exit Sub
         Dim lngcount As Long = dtTB.Rows.Count
         If lngcount = 0 Then
             Timer1.Enabled = True
@@ -346,12 +346,14 @@ Friend Class Main_Renamed
             Dim MatnPeigiri As String = strTell2 & vbCrLf & strName2 & vbCrLf & dtTB.Rows(rowindex)("fldCodeMeli") & vbCrLf & dtTB.Rows(rowindex)("fldCodeKhanom") & " " & dtTB.Rows(rowindex)("fldCity") & vbCrLf & dtTB.Rows(rowindex)("fldDate")
 
             dtTB1 = clsConnection.QueryTable("Select * from tblSikhKhanom Where fldCode='" & SqlText(dtTB.Rows(rowindex)("fldCodeKhanom")) & "' and fldCity='" & SqlText(dtTB.Rows(rowindex)("fldCity")) & "'")
+            ' A provider not in tblSikhKhanom yet: the row waits for the next tick.
+            If dtTB1 Is Nothing OrElse dtTB1.Rows.Count = 0 Then Timer1.Enabled = True : Exit Sub
             Dim strtell1 As String = dtTB1.Rows(0)("fldTell")
             Dim strMatn As String
             Dim strName1 As String = dtTB1.Rows(0)("fldName")
             strMatn = strName1 & vbCrLf & dtTB1.Rows(0)("fldCity") & vbCrLf & strtell1 & vbCrLf & dtTB.Rows(rowindex)("fldCodeKhanom") & " " & dtTB.Rows(rowindex)("fldCity")
             If dtTB1.Rows(0)("fldMalek") = "نمونه" Then
-                SMSNumber.Text = "09000000000"
+                strtell1 = "09000000000"
             Else
                 SMSNumber.Text = strtell1
             End If
@@ -428,7 +430,7 @@ Friend Class Main_Renamed
             strLocation = SMSList.Items(i).SubItems(3).Text
             strNumber = SMSList.Items(i).SubItems(5).Text
 
-            If Len(strNumber) > 6 Then
+            If Len(strNumber) > 7 Then
                 If Mid(strNumber, Len(strNumber) - 7, 8) = "06423923" Then
                     If Matn.Length < 10 Then
                         PosManabe = PosManabe + Matn
@@ -444,7 +446,7 @@ Friend Class Main_Renamed
                 End If
             End If
 
-            If Len(Matn) > 20 And Len(strNumber) > 6 Then
+            If Len(Matn) > 20 And Len(strNumber) > 7 Then
 
                 Bank = ""
                 If Mid(strNumber, Len(strNumber) - 7, 8) = "20004000" Then
@@ -500,7 +502,7 @@ Friend Class Main_Renamed
                         If PosKalameMoavagh > 0 Then
                             mablagh = Mid$(Matn, PosKalameMoavagh + 24, 15)
                             PosRial = InStr(mablagh, "ري")
-                            mablagh = Mid$(mablagh, 1, PosRial - 1).Replace(",", "")
+                            mablagh = Mid$(mablagh, 1, Math.Max(PosRial - 1, 0)).Replace(",", "")
                             mStrMablaghAnsar = mablagh
                         End If
                         'ansar end
@@ -547,6 +549,7 @@ Friend Class Main_Renamed
                 MatnAga.ExecuteCommand("INSERT INTO tblChert (fldMatn,fldMobile) VALUES(N'" & Matn & "','" & SqlText(strNumber) & "') ")
             End If
 
+            SMSFolders.SelectedIndex = SMSFolders.Items.IndexOf(SMSList.Items(i).SubItems(1).Text)
             SMSLocation.Text = strLocation
             DeletePayamak()
         Next i
@@ -637,7 +640,7 @@ Friend Class Main_Renamed
 
         dtTB = clsConnection.QueryTable("SELECT    ID, fldMatn, fldTell, fldVaziat FROM         tblSmsRizeSms where fldvaziat='nosend' order by id")
         Dim rowindex As Long = 0
-        If dtTB Is Nothing Then Exit Sub
+        If dtTB Is Nothing Then timSmsAuto.Enabled = True : Exit Sub
         Dim lngcount As Long = dtTB.Rows.Count
         If lngcount = 0 Then
             timSmsAuto.Enabled = True
@@ -680,7 +683,7 @@ Friend Class Main_Renamed
         timSmsTablighat.Enabled = False
 
         dtTB = clsConnection.QueryTable("SELECT ID, fldMatn, fldTell, fldVaziat FROM tblSmsTablighat where fldVaziat='nosend' order by ID")
-        If dtTB Is Nothing Then Exit Sub
+        If dtTB Is Nothing Then timSmsTablighat.Enabled = True : Exit Sub
         If dtTB.Rows.Count > 0 Then
             SMSNumber.Text = dtTB.Rows(0)("fldTell")
             SMSText.Text = dtTB.Rows(0)("fldMatn")

@@ -31,9 +31,13 @@ Public Class AutomaticJobsTests
     <Fact>
     Sub TrackingRowsSendBothSidesTheirDetails()
         Run(Sub(form)
-                Execute("INSERT INTO tblSikhKhanom (fldCode, fldCity, fldTell, fldName, fldMalek) VALUES ('K1', 'Tehran', '0912111', 'Provider', 'Owner')")
-                Execute("INSERT INTO tblSikhTarakonesh (fldCodeKhanom, fldPeigiri, fldMobile, fldName, fldCodeMeli, fldCity, fldDate) VALUES ('K1', 'P1', '0912222', 'Customer', '0012345678', 'Tehran', '96/11/22'), (NULL, 'P2', '0912333', 'Nobody', '1', 'Tehran', '96/11/22')")
+                Execute("INSERT INTO tblSikhTarakonesh (fldCodeKhanom, fldPeigiri, fldMobile, fldName, fldCodeMeli, fldCity, fldDate) VALUES ('K1', 'P1', 'no number', 'Customer', '0012345678', 'Tehran', '96/11/22'), (NULL, 'P2', '0912333', 'Nobody', '1', 'Tehran', '96/11/22')")
                 Connect(form)
+                ' The provider is not known yet, then the customer's number fails: the row waits for both.
+                Assert.True(Until(Function() Db("SELECT ID FROM tblSikhTarakonesh").Rows.Count = 1))
+                Execute("INSERT INTO tblSikhKhanom (fldCode, fldCity, fldTell, fldName, fldMalek) VALUES ('K1', 'Tehran', '0912111', 'Provider', 'Owner')")
+                Assert.True(Until(Function() form.lblError1.Text = "Error1"))
+                Execute("UPDATE tblSikhTarakonesh SET fldMobile='0912222'")
                 Assert.True(Until(Function() Db("SELECT ID FROM tblSikhTarakonesh WHERE fldSms='1'").Rows.Count = 1))
                 Dim toCustomer As String = "Provider" & vbCrLf & "Tehran" & vbCrLf & "0912111" & vbCrLf & "K1 Tehran"
                 Dim toProvider As String = "0912222" & vbCrLf & "Customer" & vbCrLf & "0012345678" & vbCrLf & "K1 Tehran" & vbCrLf & "96/11/22"

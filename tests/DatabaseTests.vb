@@ -16,7 +16,7 @@ Public Class DatabaseTests
                 Dim retrying As New RetryingDatabaseHelper
                 plain.ExecuteCommand("INSERT INTO tblChert (fldMatn, fldMobile) VALUES (N'سلام', '1')")
                 retrying.ExecuteCommand("INSERT INTO tblChert (fldMatn, fldMobile) VALUES (N'b', NULL)")
-                retrying.ExecuteCommand("INSERT INTO tblNothing VALUES (1)")
+                Assert.Throws(Of SqlException)(Sub() retrying.ExecuteCommand("INSERT INTO tblNothing VALUES (1)"))
                 Dim rows As DataTable = plain.QueryTable("SELECT ID, fldMatn, fldMobile FROM tblChert ORDER BY ID")
                 Assert.Equal({"سلام", "b"}, rows.Rows.Cast(Of DataRow).Select(Function(r) r("fldMatn")))
                 Assert.IsType(Of Integer)(rows.Rows(0)("ID"))
@@ -26,23 +26,26 @@ Public Class DatabaseTests
             End Sub)
     End Sub
 
+    ' While the database does not answer, a query gives up after a few tries and a RetryingDatabaseHelper command fails,
+    ' with the mark red; the queued SMS go out once it answers again. A call that waited for the database would come
+    ' back with the setting mended, 25 seconds on.
     <Fact>
-    Sub TheMarkIsRedWhileTheDatabaseDoesNotAnswer()
+    Sub WhileTheDatabaseDoesNotAnswerTheMarkIsRedAndTheJobsGoOnAfter()
         Run(Sub(form)
-                Dim seen As Color
+                Execute("INSERT INTO tblSmsRizeSms (fldMatn, fldTell, fldVaziat) VALUES (N'queued', '0912001', 'nosend')")
                 dorlanix.My.MySettings.Default("Connection") = Connection().Replace(",1433", ",1") & ";Connect Timeout=1"
                 Dim mend As New Thread(Sub()
-                                           Dim limit As DateTime = DateTime.Now.AddSeconds(20)
-                                           Do Until form.lblConnect.BackColor = Color.Red OrElse DateTime.Now > limit
-                                               Thread.Sleep(20)
-                                           Loop
-                                           seen = form.lblConnect.BackColor
+                                           Thread.Sleep(25000)
                                            dorlanix.My.MySettings.Default("Connection") = Connection()
                                        End Sub)
                 mend.Start()
-                Db("SELECT 1")
-                mend.Join()
-                Assert.Equal(Color.Red, seen)
+                form.timSmsAuto.Enabled = True
+                Assert.Null(Db("SELECT 1"))
+                Assert.Empty(New RetryingDatabaseHelper().QueryTable("SELECT 1").Rows)
+                Assert.Throws(Of InvalidOperationException)(Sub() Call New RetryingDatabaseHelper().ExecuteCommand("DELETE FROM tblChert"))
+                Assert.Equal(Color.Red, form.lblConnect.BackColor)
+                Assert.True(Until(Function() Not mend.IsAlive, 30))
+                Assert.True(Until(Function() Db("SELECT ID FROM tblSmsRizeSms WHERE fldVaziat='nosend'").Rows.Count = 0, 20))
                 Assert.Equal(Color.Green, form.lblConnect.BackColor)
             End Sub)
     End Sub
