@@ -27,9 +27,9 @@ TryAgain:
             mCmd.Connection = mCon
             MdtAp.SelectCommand = mCmd
 
-            Main_Renamed.lblConnect.BackColor = Color.Green
+            Main.lblConnect.BackColor = Color.Green
         Catch ex As Exception
-            Main_Renamed.lblConnect.BackColor = Color.Red
+            Main.lblConnect.BackColor = Color.Red
 
             ' Tries three times, half a second apart; then returns with the connection closed and
             ' a red mark.
@@ -114,9 +114,9 @@ TryAgain:
             MdtAp.SelectCommand = mCmd
 
 
-            Main_Renamed.lblConnect.BackColor = Color.Green
+            Main.lblConnect.BackColor = Color.Green
         Catch ex As Exception
-            Main_Renamed.lblConnect.BackColor = Color.Red
+            Main.lblConnect.BackColor = Color.Red
 
             intTry = intTry + 1
             If intTry < 3 Then

@@ -96,7 +96,7 @@ Public Class DatabaseTests
             Assert.Equal(1, running.ExitCode)
         Finally
             Process.Start("pkill", "-f " & mark).WaitForExit()
-            dorlanix.My.MyProject.Forms.Main_Renamed = Nothing
+            dorlanix.My.MyProject.Forms.Main = Nothing
         End Try
     End Sub
 

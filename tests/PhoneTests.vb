@@ -1,4 +1,4 @@
-' The phone's own screens, through Main_Renamed and the control as the program joins them.
+' The phone's own screens, through Main and the control as the program joins them.
 Public Class PhoneTests
 
     Private Shared Function Sent() As String

@@ -6,7 +6,7 @@ Public Class StartTests
 
     ' Runs in the program's domain: acts on its window, once the window is up and the database mark is green.
     Private Shared Sub ConnectWithTheTestsPhone()
-        Dim window As Main_Renamed = Started()
+        Dim window As Main = Started()
         window.Invoke(Sub()
                           window.Parameter.Text = CStr(AppDomain.CurrentDomain.GetData("Parameter"))
                           window.Connect.PerformClick()
@@ -16,7 +16,7 @@ Public Class StartTests
     End Sub
 
     Private Shared Sub ShowTheStart()
-        Dim window As Main_Renamed = Started()
+        Dim window As Main = Started()
         window.Invoke(Sub()
                           AppDomain.CurrentDomain.SetData("Parameter", window.Parameter.Text)
                           AppDomain.CurrentDomain.SetData("SMSCount", window.SMSCountText.Text)
@@ -24,10 +24,10 @@ Public Class StartTests
                       End Sub)
     End Sub
 
-    Private Shared Function Started() As Main_Renamed
-        Dim window As Main_Renamed = Nothing
+    Private Shared Function Started() As Main
+        Dim window As Main = Nothing
         Assert.True(Until(Function()
-                              window = Application.OpenForms.OfType(Of Main_Renamed).FirstOrDefault()
+                              window = Application.OpenForms.OfType(Of Main).FirstOrDefault()
                               Return window IsNot Nothing AndAlso window.IsHandleCreated AndAlso window.lblConnect.BackColor = Drawing.Color.Green
                           End Function, 20))
         Return window

@@ -3,14 +3,14 @@ Imports System.Threading
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ' Runs a test on a thread of its own, as the program's window thread: the window is that thread's default
-' instance of Main_Renamed, shown, on a fresh database and with a fresh copy of the template phone in its
+' instance of Main, shown, on a fresh database and with a fresh copy of the template phone in its
 ' Parameter box. Message boxes are closed as they open and their texts kept in Shown.
 Module Window
 
     Public Shown As New List(Of String)
     Public Phone As String
 
-    Sub Run(ByVal body As Action(Of Main_Renamed))
+    Sub Run(ByVal body As Action(Of Main))
         Dim failure As Exception = Nothing
         Dim worker As New Thread(Sub()
                                      Try
@@ -25,7 +25,7 @@ Module Window
         If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
     End Sub
 
-    Private Sub RunHere(ByVal body As Action(Of Main_Renamed))
+    Private Sub RunHere(ByVal body As Action(Of Main))
         Shown.Clear()
         ' Mono's settings provider reads the runner's config, not this assembly's: the setting is taken from the program's.
         dorlanix.My.MySettings.Default("Connection") = Connection()
@@ -35,7 +35,7 @@ Module Window
         Dim closer As New Windows.Forms.Timer With {.Interval = 50}
         AddHandler closer.Tick, AddressOf CloseMessageBoxes
         closer.Start()
-        Dim form As Main_Renamed = dorlanix.My.MyProject.Forms.Main_Renamed
+        Dim form As Main = dorlanix.My.MyProject.Forms.Main
         Try
             form.Show()
             form.Parameter.Text = Phone & ", 115200"
@@ -88,7 +88,7 @@ Module Window
         Return folder
     End Function
 
-    Sub Connect(ByVal form As Main_Renamed)
+    Sub Connect(ByVal form As Main)
         form.Connect.PerformClick()
         Assert.False(form.Connect.Enabled, String.Join(" ", Shown))
     End Sub

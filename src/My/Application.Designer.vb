@@ -21,7 +21,7 @@ Namespace My
 
         <Global.System.Diagnostics.DebuggerStepThroughAttribute()> _
         Protected Overrides Sub OnCreateMainForm()
-            Me.MainForm = Global.dorlanix.Main_Renamed
+            Me.MainForm = Global.dorlanix.Main
         End Sub
     End Class
 End Namespace

@@ -1,4 +1,4 @@
-<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> Partial Class Main_Renamed
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> Partial Class Main
 #Region "Windows Form Designer generated code "
     <System.Diagnostics.DebuggerNonUserCode()> Public Sub New()
         MyBase.New()
@@ -100,13 +100,13 @@
     Public WithEvents Label9 As System.Windows.Forms.Label
     Public WithEvents Label10 As System.Windows.Forms.Label
     Public WithEvents Label11 As System.Windows.Forms.Label
-    Public WithEvents Information_Renamed As System.Windows.Forms.GroupBox
+    Public WithEvents Information As System.Windows.Forms.GroupBox
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
-        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(Main_Renamed))
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(Main))
         Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
         Me.SMSList = New System.Windows.Forms.ListView()
         Me._SMSList_ColumnHeader_1 = CType(New System.Windows.Forms.ColumnHeader(), System.Windows.Forms.ColumnHeader)
@@ -173,7 +173,7 @@
         Me.Label1 = New System.Windows.Forms.Label()
         Me.Label2 = New System.Windows.Forms.Label()
         Me.Label3 = New System.Windows.Forms.Label()
-        Me.Information_Renamed = New System.Windows.Forms.GroupBox()
+        Me.Information = New System.Windows.Forms.GroupBox()
         Me.Button2 = New System.Windows.Forms.Button()
         Me.HW = New System.Windows.Forms.TextBox()
         Me.Manufacture = New System.Windows.Forms.TextBox()
@@ -209,7 +209,7 @@
         CType(Me.KylixSMS, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.VoiceCall.SuspendLayout()
         Me.Connection.SuspendLayout()
-        Me.Information_Renamed.SuspendLayout()
+        Me.Information.SuspendLayout()
         Me.SuspendLayout()
         '
         'SMSList
@@ -1052,39 +1052,39 @@
         Me.Label3.TabIndex = 22
         Me.Label3.Text = "Parameter"
         '
-        'Information_Renamed
+        'Information
         '
-        Me.Information_Renamed.BackColor = System.Drawing.SystemColors.Control
-        Me.Information_Renamed.Controls.Add(Me.Button2)
-        Me.Information_Renamed.Controls.Add(Me.HW)
-        Me.Information_Renamed.Controls.Add(Me.Manufacture)
-        Me.Information_Renamed.Controls.Add(Me.Model)
-        Me.Information_Renamed.Controls.Add(Me.IMEI)
-        Me.Information_Renamed.Controls.Add(Me.Network)
-        Me.Information_Renamed.Controls.Add(Me.Battery)
-        Me.Information_Renamed.Controls.Add(Me.Signal)
-        Me.Information_Renamed.Controls.Add(Me.Firmware)
-        Me.Information_Renamed.Controls.Add(Me.RefreshInfo)
-        Me.Information_Renamed.Controls.Add(Me.SetTime)
-        Me.Information_Renamed.Controls.Add(Me.Time)
-        Me.Information_Renamed.Controls.Add(Me.Label14)
-        Me.Information_Renamed.Controls.Add(Me.Label4)
-        Me.Information_Renamed.Controls.Add(Me.Label5)
-        Me.Information_Renamed.Controls.Add(Me.Label6)
-        Me.Information_Renamed.Controls.Add(Me.Label7)
-        Me.Information_Renamed.Controls.Add(Me.Label8)
-        Me.Information_Renamed.Controls.Add(Me.Label9)
-        Me.Information_Renamed.Controls.Add(Me.Label10)
-        Me.Information_Renamed.Controls.Add(Me.Label11)
-        Me.Information_Renamed.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.Information_Renamed.Location = New System.Drawing.Point(584, 4)
-        Me.Information_Renamed.Name = "Information_Renamed"
-        Me.Information_Renamed.Padding = New System.Windows.Forms.Padding(0)
-        Me.Information_Renamed.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.Information_Renamed.Size = New System.Drawing.Size(197, 313)
-        Me.Information_Renamed.TabIndex = 0
-        Me.Information_Renamed.TabStop = False
-        Me.Information_Renamed.Text = "Device"
+        Me.Information.BackColor = System.Drawing.SystemColors.Control
+        Me.Information.Controls.Add(Me.Button2)
+        Me.Information.Controls.Add(Me.HW)
+        Me.Information.Controls.Add(Me.Manufacture)
+        Me.Information.Controls.Add(Me.Model)
+        Me.Information.Controls.Add(Me.IMEI)
+        Me.Information.Controls.Add(Me.Network)
+        Me.Information.Controls.Add(Me.Battery)
+        Me.Information.Controls.Add(Me.Signal)
+        Me.Information.Controls.Add(Me.Firmware)
+        Me.Information.Controls.Add(Me.RefreshInfo)
+        Me.Information.Controls.Add(Me.SetTime)
+        Me.Information.Controls.Add(Me.Time)
+        Me.Information.Controls.Add(Me.Label14)
+        Me.Information.Controls.Add(Me.Label4)
+        Me.Information.Controls.Add(Me.Label5)
+        Me.Information.Controls.Add(Me.Label6)
+        Me.Information.Controls.Add(Me.Label7)
+        Me.Information.Controls.Add(Me.Label8)
+        Me.Information.Controls.Add(Me.Label9)
+        Me.Information.Controls.Add(Me.Label10)
+        Me.Information.Controls.Add(Me.Label11)
+        Me.Information.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.Information.Location = New System.Drawing.Point(584, 4)
+        Me.Information.Name = "Information"
+        Me.Information.Padding = New System.Windows.Forms.Padding(0)
+        Me.Information.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.Information.Size = New System.Drawing.Size(197, 313)
+        Me.Information.TabIndex = 0
+        Me.Information.TabStop = False
+        Me.Information.Text = "Device"
         '
         'Button2
         '
@@ -1414,7 +1414,7 @@
         '
         Me.timSmsAuto.Interval = 1000
         '
-        'Main_Renamed
+        'Main
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
@@ -1430,14 +1430,14 @@
         Me.Controls.Add(Me.SMS)
         Me.Controls.Add(Me.VoiceCall)
         Me.Controls.Add(Me.Connection)
-        Me.Controls.Add(Me.Information_Renamed)
+        Me.Controls.Add(Me.Information)
         Me.Cursor = System.Windows.Forms.Cursors.Default
         Me.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.Location = New System.Drawing.Point(10, 29)
         Me.MaximizeBox = False
-        Me.Name = "Main_Renamed"
+        Me.Name = "Main"
         Me.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "سامانه پیامکی آرتان"
@@ -1448,8 +1448,8 @@
         Me.VoiceCall.PerformLayout()
         Me.Connection.ResumeLayout(False)
         Me.Connection.PerformLayout()
-        Me.Information_Renamed.ResumeLayout(False)
-        Me.Information_Renamed.PerformLayout()
+        Me.Information.ResumeLayout(False)
+        Me.Information.PerformLayout()
         Me.ResumeLayout(False)
         Me.PerformLayout()
 

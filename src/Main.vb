@@ -1,7 +1,7 @@
 Option Explicit On
 Option Strict Off
 
-Friend Class Main_Renamed
+Friend Class Main
     Inherits System.Windows.Forms.Form
     Dim mboolPause As Boolean
     Dim mstrTimeAnsar, mStrDateAnsar, mStrMablaghAnsar, mStrShomareHesabAnsar
@@ -700,7 +700,7 @@ Friend Class Main_Renamed
         Dim clsconnection As New DatabaseHelper
         clsconnection.ExecuteCommand("Update tblTanzimateKol set fldMeghdar='" & SqlText(Namedastoor) & "' Where fldType='dastoorsms'")
     End Sub
-    Private Sub Main_Renamed_LocationChanged(sender As Object, e As EventArgs) Handles Me.LocationChanged
+    Private Sub Main_LocationChanged(sender As Object, e As EventArgs) Handles Me.LocationChanged
 
     End Sub
     Private Sub Label25_Click(sender As System.Object, e As System.EventArgs)
