@@ -15,10 +15,9 @@ Public Class DatabaseHelper
 
         Dim mCmd As New SqlClient.SqlCommand
 
-        Dim mDa As New System.Data.SqlClient.SqlDataAdapter
         Dim intTry As Integer
 TryAgain:
-10:     Try
+        Try
             ' ConnectionString cannot be changed while the connection is open, so an open
             ' connection is closed first.
             If mCon.State = ConnectionState.Open Then mCon.Close()
@@ -49,7 +48,7 @@ TryAgain:
         On Error GoTo TryAgain
         Dim DTTemp As New DataTable
 TryAgain:
-10:     Connect()
+        Connect()
         If mCon.State = ConnectionState.Closed Then
             Return Nothing
         End If
@@ -72,7 +71,7 @@ TryAgain:
 
 TryAgain:
 
-10:     Connect()
+        Connect()
         ' Connect binds the field adapter's command; this local command must be bound to the
         ' reopened connection too.
         mCmd.Connection = mCon
@@ -101,10 +100,9 @@ Public Class RetryingDatabaseHelper
 
         Dim mCmd As New SqlClient.SqlCommand
 
-        Dim mDa As New System.Data.SqlClient.SqlDataAdapter
         Dim intTry As Integer
 TryAgain:
-10:     Try
+        Try
             If mCon.State = ConnectionState.Open Then mCon.Close()
 
             mCon.ConnectionString = My.Settings.Connection
@@ -132,7 +130,7 @@ TryAgain:
         On Error GoTo TryAgain
         Dim DTTemp As New DataTable
 TryAgain:
-10:     Connect()
+        Connect()
         ' While the database does not answer, the table comes back empty.
         If mCon.State = ConnectionState.Closed Then Return DTTemp
 
