@@ -20,7 +20,7 @@ Friend Class Main
         End If
     End Function
     Function ConvertDate(ByVal dtDate)
-        Dim PosDoteh, PosSlash1, strAddZero, tempDate As String
+        Dim PosDoteh, PosSlash1, tempDate As String
         tempDate = Mid(dtDate, 1, 2)
         PosSlash1 = InStr(Mid(dtDate, 4), "/")
         tempDate = tempDate + AddZero(Mid(dtDate, 4, PosSlash1 - 1))
@@ -161,7 +161,6 @@ Friend Class Main
         End If
     End Sub
     Private Sub KylixSMS_NewCall(ByVal eventSender As System.Object, ByVal eventArgs As AxKYLIXSMSLib._DKylixSMSEvents_NewCallEvent) Handles KylixSMS.NewCall
-        Dim i
         Dim msg As String
         If eventArgs.status = 1 Then
             KylixSMS.EndCall()
@@ -214,7 +213,6 @@ Friend Class Main
         Dim a As Object
         Dim i
         Dim ret As Short
-        Dim Message As Object
         Dim Folder As String
         Dim ListItem As System.Windows.Forms.ListViewItem
         For i = 0 To 50
@@ -322,7 +320,6 @@ Friend Class Main
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         Dim clsConnection As New DatabaseHelper 'connect to sqlserver
         Dim dtTB, dtTB1 As New System.Data.DataTable
-        Dim lngTellOK As Long
 
         If mboolPause Then Exit Sub
 
@@ -632,7 +629,7 @@ Friend Class Main
 
 
         Dim clsConnection As New DatabaseHelper 'connect to sqlserver
-        Dim dtTB, dtTB1 As New System.Data.DataTable
+        Dim dtTB As New System.Data.DataTable
         Dim lngIdSms As Long
 
         If mboolPause Then Exit Sub
