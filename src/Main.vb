@@ -356,14 +356,13 @@ Friend Class Main
             End If
             For i As Short = 0 To 1
 
-                Dim objClass As New DatabaseHelper
 
                 If i = 0 Then
                     SMSNumber.Text = strTell2
                     SMSText.Text = strMatn
                     If SendSms() = 1 Then
 
-                        objClass.ExecuteCommand("INSERT INTO tblSmsRizeSms (fldMatn, fldTell) VALUES  ('" & SqlText(strMatn) & "','" & SqlText(strTell2) & "')")
+                        clsConnection.ExecuteCommand("INSERT INTO tblSmsRizeSms (fldMatn, fldTell) VALUES  ('" & SqlText(strMatn) & "','" & SqlText(strTell2) & "')")
 
                         lblError1.Text = "OK1"
                     Else
@@ -377,7 +376,7 @@ Friend Class Main
                     mIDAgha = dtTB.Rows(rowindex)("ID")
                     If SendSms() = 1 Then
                         clsConnection.ExecuteCommand("Update tblSikhTarakonesh Set fldSms='1' Where ID=" & mIDAgha)
-                        objClass.ExecuteCommand("INSERT INTO tblSmsRizeSms (fldMatn, fldTell) VALUES  ('" & SqlText(MatnPeigiri) & "','" & SqlText(strtell1) & "')")
+                        clsConnection.ExecuteCommand("INSERT INTO tblSmsRizeSms (fldMatn, fldTell) VALUES  ('" & SqlText(MatnPeigiri) & "','" & SqlText(strtell1) & "')")
                         lblError2.Text = "OK2"
                     Else
                         lblError2.Text = "ERROR2"
@@ -420,7 +419,7 @@ Friend Class Main
         Dim i As Integer
         Dim Tarikh As String
         Dim PosEgozariShode As Integer
-        Dim PosManabe As String
+        Dim strManabe As String
         For i = 0 To itemcount - 1
 
             Matn = SMSList.Items(i).SubItems(7).Text.Replace("'", "")
@@ -430,8 +429,8 @@ Friend Class Main
             If Len(strNumber) > 7 Then
                 If Mid(strNumber, Len(strNumber) - 7, 8) = "06423923" Then
                     If Matn.Length < 10 Then
-                        PosManabe = PosManabe + Matn
-                        mStrShomareHesabAnsar = PosManabe
+                        strManabe = strManabe + Matn
+                        mStrShomareHesabAnsar = strManabe
                         Dim clsConnection1 As New RetryingDatabaseHelper 'connect to sqlserver
                         clsConnection1.ExecuteCommand("INSERT INTO tblSmsBank (fldMablagh, fldDate, fldTime,fldBank,fldShomareHesab) VALUES('" & mStrMablaghAnsar & "','" & mStrDateAnsar & "','" & mstrTimeAnsar & "','" & "ansar" & "','" & mStrShomareHesabAnsar & "') ")
                         Label25.Text = ""
@@ -488,7 +487,7 @@ Friend Class Main
                     If Bank = "ansar" Then
                         PosEgozariShode = InStr(Matn, "از")
                         If PosEgozariShode > 0 Then
-                            PosManabe = Mid$(Matn, PosEgozariShode + 2)
+                            strManabe = Mid$(Matn, PosEgozariShode + 2)
                         End If
                     End If
 
@@ -530,20 +529,20 @@ Friend Class Main
 
                             clsConnection3.ExecuteCommand("INSERT INTO tblChert (fldMatn,fldMobile) VALUES(N'" & Matn & "','" & SqlText(strNumber) & "') ")
                         Else
-                            Dim MatnAgha5 As New RetryingDatabaseHelper 'connect to sqlserver
-                            MatnAgha5.ExecuteCommand("INSERT INTO tblChert (fldMatn,fldMobile) VALUES(N'" & Matn & "','" & SqlText(strNumber) & "') ")
+                            Dim clsConnection As New RetryingDatabaseHelper 'connect to sqlserver
+                            clsConnection.ExecuteCommand("INSERT INTO tblChert (fldMatn,fldMobile) VALUES(N'" & Matn & "','" & SqlText(strNumber) & "') ")
                         End If
                     End If
 
                 Else
-                    Dim MatnAga As New RetryingDatabaseHelper 'connect to sqlserver
-                    MatnAga.ExecuteCommand("INSERT INTO tblChert (fldMatn,fldMobile) VALUES(N'" & Matn & "','" & SqlText(strNumber) & "') ")
+                    Dim clsConnection As New RetryingDatabaseHelper 'connect to sqlserver
+                    clsConnection.ExecuteCommand("INSERT INTO tblChert (fldMatn,fldMobile) VALUES(N'" & Matn & "','" & SqlText(strNumber) & "') ")
                 End If
 
 
             Else
-                Dim MatnAga As New RetryingDatabaseHelper 'connect to sqlserver
-                MatnAga.ExecuteCommand("INSERT INTO tblChert (fldMatn,fldMobile) VALUES(N'" & Matn & "','" & SqlText(strNumber) & "') ")
+                Dim clsConnection As New RetryingDatabaseHelper 'connect to sqlserver
+                clsConnection.ExecuteCommand("INSERT INTO tblChert (fldMatn,fldMobile) VALUES(N'" & Matn & "','" & SqlText(strNumber) & "') ")
             End If
 
             SMSFolders.SelectedIndex = SMSFolders.Items.IndexOf(SMSList.Items(i).SubItems(1).Text)
@@ -649,14 +648,13 @@ Friend Class Main
 
             For i As Short = 0 To 1
 
-                Dim objClass As New DatabaseHelper
 
                 If i = 0 Then
                     SMSNumber.Text = strTell2
                     SMSText.Text = strMatn
                     If SendSms() = 1 Then
 
-                        objClass.ExecuteCommand("UPDATE    tblSmsRizeSms SET fldVaziat='sent' Where id=" & lngIdSms)
+                        clsConnection.ExecuteCommand("UPDATE    tblSmsRizeSms SET fldVaziat='sent' Where id=" & lngIdSms)
 
                         lblError1.Text = "OK1"
                     Else
