@@ -1,4 +1,4 @@
-' Incoming SMS (job 13): every message stored in tblChert under its own number, bank messages recorded in
+' Incoming SMS: every message stored in tblChert under its own number, bank messages recorded in
 ' tblSmsBank by the rules of each bank, each message deleted from the phone.
 Public Class BankSmsTests
 
