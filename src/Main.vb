@@ -356,7 +356,6 @@ Friend Class Main
             End If
             For i As Short = 0 To 1
 
-
                 If i = 0 Then
                     SMSNumber.Text = strTell2
                     SMSText.Text = strMatn
@@ -647,7 +646,6 @@ Friend Class Main
             lngIdSms = dtTB.Rows(rowindex)("id")
 
             For i As Short = 0 To 1
-
 
                 If i = 0 Then
                     SMSNumber.Text = strTell2
